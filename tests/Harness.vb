@@ -9,6 +9,8 @@ Imports Xunit
 Public Class Harness
     Implements ICollectionFixture(Of Harness), IDisposable
 
+    Public Const AcnKey As String = "SOFTWARE\Alvatro\Iatros_xp\ACN"
+    Public Const CartelleKey As String = "SOFTWARE\Alvatro\Iatros_xp\Cartelle"
     Public Shared ReadOnly Bin As String = AppDomain.CurrentDomain.BaseDirectory
     Public Shared ReadOnly ServerFolder As String = NewFolder()
     Public Shared ReadOnly Acn As String = Path.Combine(ServerFolder, "ftp", "ACN")
@@ -61,7 +63,7 @@ Public Class Harness
 
     'Form1 aperta come la apre il programma (Load, poi Shown), con IatrosMSSQLConfigDir = config: la cartella temporanea è config\temp.
     Public Shared Function Shown(config As String) As Form1
-        Using key = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Alvatro\Iatros_xp\Cartelle")
+        Using key = Microsoft.Win32.Registry.LocalMachine.CreateSubKey(CartelleKey)
             key.SetValue("IatrosMSSQLConfigDir", config)
         End Using
         Dim form As New Form1

@@ -29,7 +29,7 @@ Public Class InstallerTests
     <Fact>
     Public Sub UpdateRunsMsiexecOnTheDownloadedPackagePassiveWithLu()
         Dim config = NewFolder(), temp = Path.Combine(config, "temp")
-        SetRegistry("SOFTWARE\Alvatro\Iatros_xp\ACN", "Versione", "2.3.0", "SOFTWARE\Alvatro\Iatros_xp\Cartelle", "IatrosMSSQLConfigDir", config)
+        SetRegistry(AcnKey, "Versione", "2.3.0", CartelleKey, "IatrosMSSQLConfigDir", config)
         ServeVersion25()
         Dim install = "msiexec: installa " & temp & "/" & Name & ".msi (presente) opzioni:"
         Dim log = " /l*v " & config & "\temp\SetupIatrosNET.log" & vbLf

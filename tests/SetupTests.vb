@@ -5,8 +5,6 @@ Imports Xunit
 'Avvio, versione installata, cartella temporanea, versione disponibile e controllo all'apertura.
 <Collection("programma")>
 Public Class SetupTests
-    Const Acn As String = "SOFTWARE\Alvatro\Iatros_xp\ACN"
-
     <Fact>
     Public Sub StartShowsSystemArchitectureAndServicePack()
         SetRegistry()
@@ -25,7 +23,7 @@ Public Class SetupTests
         Serve(Nothing)
         Dim other = "Software\Microsoft\Windows\CurrentVersion\Uninstall\Altro"
         Dim iatros = "Software\Microsoft\Windows\CurrentVersion\Uninstall\{ACN}"
-        For Each entry In {({Acn, "Versione", "2.3.0"}, "2.3.0"),
+        For Each entry In {({AcnKey, "Versione", "2.3.0"}, "2.3.0"),
                            ({"SOFTWARE\Wow6432Node\Alvatro\Iatros_xp\ACN", "Versione", "2.4.0"}, "2.4.0"),
                            ({other, "DisplayName", "Altro", iatros, "DisplayName", "Iatros ACN 2", iatros, "DisplayVersion", "2.1.0"}, "2.1.0")}
             SetRegistry(entry.Item1)
@@ -48,7 +46,7 @@ Public Class SetupTests
     <Fact>
     Public Sub TempFolderFromTheRegistryGetsTheLog()
         Dim config = NewFolder()
-        SetRegistry(Acn, "Versione", "2.5.0", "SOFTWARE\Alvatro\Iatros_xp\Cartelle", "IatrosMSSQLConfigDir", config)
+        SetRegistry(AcnKey, "Versione", "2.5.0", CartelleKey, "IatrosMSSQLConfigDir", config)
         Serve("SetupIatrosNET_2_5_x64")
         RunProgram(CopyProgram(), "lu")
         Assert.Contains("installata:2.5.0", File.ReadAllText(Path.Combine(config, "temp", "SetupIatrosNETcheck.log")))
@@ -56,7 +54,7 @@ Public Class SetupTests
 
     <Fact>
     Public Sub AvailableVersionComesFromTheServerList()
-        SetRegistry(Acn, "Versione", "9.0.0")
+        SetRegistry(AcnKey, "Versione", "9.0.0")
         Serve("SetupIatrosNET_2_5_x64", "SetupIatrosNET_2_4_x86")
         Using form = Shown(NewFolder())
             Assert.Equal("2.5.0", form.LabelDisponibile.Text)
@@ -69,7 +67,7 @@ Public Class SetupTests
 
     <Fact>
     Public Sub CheckLogsAndEndsWithLuOnlyWhenNothingIsNewer()
-        SetRegistry(Acn, "Versione", "2.5.0")
+        SetRegistry(AcnKey, "Versione", "2.5.0")
         Serve("SetupIatrosNET_2_5_x64")
         Dim program = CopyProgram()
         RunProgram(program, "lu")
