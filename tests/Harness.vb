@@ -35,7 +35,7 @@ Public Class Harness
         server.Kill()
     End Sub
 
-    'Una cartella nuova; "lu" nel percorso varrebbe come l'opzione lu.
+    'Una cartella nuova.
     Public Shared Function NewFolder() As String
         Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "iatros-" & Guid.NewGuid().ToString("N"))).FullName
     End Function

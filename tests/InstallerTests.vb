@@ -33,9 +33,10 @@ Public Class InstallerTests
         ServeVersion25()
         Dim install = "msiexec: installa " & temp & "/" & Name & ".msi (presente) opzioni:"
         Dim log = " /l*v " & config & "\temp\SetupIatrosNET.log" & vbLf
-        Using form = Shown(config)
-            Assert.True(form.IsDisposed)
-        End Using
+        'Senza lu, anche da una cartella che ha "lu" nel nome.
+        Dim program = CopyProgram()
+        Directory.Move(program, program & "Luca")
+        RunProgram(program & "Luca", "")
         Assert.Equal(install & log, WaitForFile(Path.Combine(temp, "msiexec-stand-in.log")))
 
         File.Delete(Path.Combine(temp, "msiexec-stand-in.log"))
